@@ -500,9 +500,9 @@ namespace SolbeVio
         public static Boolean PrintMicroPDF(int nHorizontalPos, int nVerticalPos, int nModuleWidth, int nBarHeight, int nMode, int nRotation, int HRI, String pData)
         {
             if (Is64Bit())
-                return BXLLIB_x64.PrintMicroPDF(nHorizontalPos, nVerticalPos, nModuleWidth, nBarHeight, nRotation, HRI, pData);
+                return BXLLIB_x64.PrintMicroPDF(nHorizontalPos, nVerticalPos, nModuleWidth, nBarHeight, nMode, nRotation, HRI, pData);
             else
-                return BXLLIB_x86.PrintMicroPDF(nHorizontalPos, nVerticalPos, nModuleWidth, nBarHeight, nRotation, HRI, pData);
+                return BXLLIB_x86.PrintMicroPDF(nHorizontalPos, nVerticalPos, nModuleWidth, nBarHeight, nMode, nRotation, HRI, pData);
         }
         public static Boolean PrintIMB(int nHorizontalPos, int nVerticalPos, int nRotation, int nHRI, String pData)
         {
