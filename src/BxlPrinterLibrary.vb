@@ -29,7 +29,7 @@ Public Class BxlPrinterLibrary
     End Function
 
     <DllImport(DllName, EntryPoint:="GetDllVersion")>
-    Public Shared Function GetDllVersion_x86(ByVal strBxlPrtList As Text.StringBuilder) As Boolean
+    Public Shared Function GetDllVersion_x86(ByVal strDllVersion As Text.StringBuilder) As Boolean
     End Function
 
     <DllImport(DllName, EntryPoint:="GetPrinterResolution")>

@@ -102,12 +102,12 @@ Public Class PrinterWrapper
     ''' The result is filled into the caller's StringBuilder by the selected library, and nothing is
     ''' checked or trimmed here.
     ''' </summary>
-    Public Function GetDllVersion(ByVal strBxlPrtList As Text.StringBuilder) As Boolean
+    Public Function GetDllVersion(ByVal strDllVersion As Text.StringBuilder) As Boolean
         Select Case IsWow64()
             Case True
-                Return PrinterLibX64.GetDllVersion_x64(strBxlPrtList)
+                Return PrinterLibX64.GetDllVersion_x64(strDllVersion)
             Case False
-                Return BxlPrinterLibrary.GetDllVersion_x86(strBxlPrtList)
+                Return BxlPrinterLibrary.GetDllVersion_x86(strDllVersion)
         End Select
     End Function
 
